@@ -10,6 +10,7 @@ Imports System.Reflection
 ''' </summary>
 Module Ui
     Private ReadOnly steps As New List(Of Func(Of Form, Boolean))
+    Private ReadOnly owned As New List(Of Form)
     Private ReadOnly handled As New List(Of Form)
     Public ReadOnly Seen As New List(Of String)
     Private hooked As Boolean
@@ -21,7 +22,6 @@ Module Ui
             hooked = True
         End If
         steps.Clear()
-        handled.Clear()
         Seen.Clear()
         steps.AddRange(planned)
     End Sub
@@ -45,11 +45,13 @@ Module Ui
                End Function
     End Function
 
-    ''' <summary>Shows the calculator, answering the shareware notice with OK.</summary>
-    Public Function StartCalc() As frmCalc
+    ''' <summary>Shows the calculator, answering the shareware notice with OK; the settings file
+    ''' is removed first unless it is to be read back.</summary>
+    Public Function StartCalc(Optional ByVal keepSettings As Boolean = False) As frmCalc
+        If Not keepSettings Then IO.File.Delete(IniPath())
         Dim calc As New frmCalc
         Plan(Answer("OK"))
-        handled.Add(calc)
+        owned.Add(calc)
         calc.Show()
         Assert.Contains("シェアウエア", Seen.Single())
         Return calc
@@ -68,6 +70,42 @@ Module Ui
         Next
     End Sub
 
+    ''' <summary>Clicks the calculator's buttons: digits . : + - * / = as on them, C clear, A all
+    ''' clear, &lt; back, ~ sign, % percent, P M+, Q M-, R MR, Z MC.</summary>
+    Public Sub Press(ByVal calc As frmCalc, ByVal text As String)
+        Dim names As String = "0123456789.:+-*/=CA<~%PQRZ"
+        Dim buttons() As Button = {calc.btn0, calc.btn1, calc.btn2, calc.btn3, calc.btn4, calc.btn5, calc.btn6, _
+            calc.btn7, calc.btn8, calc.btn9, calc.btnPeriod, calc.btnHms, calc.btnPlus, calc.btnMinus, _
+            calc.btnMultiple, calc.btnDivide, calc.btnEqual, calc.btnClear, calc.btnAllClear, calc.btnUndo, _
+            calc.btnPlusMinus, calc.btnPercent, calc.btnMplus, calc.btnMminus, calc.btnMr, calc.btnMc}
+        For Each ch As Char In text
+            buttons(names.IndexOf(ch)).PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>Opens the history window from the calculator's 履歴 button, reads its text and closes it
+    ''' unchanged.</summary>
+    Public Function HistoryText(ByVal calc As frmCalc) As String
+        Dim text As String = Nothing
+        Plan(Work(Sub(f)
+                      text = DirectCast(f, frmHistry).txbHistry.Text
+                      f.Close()
+                  End Sub))
+        calc.tsbHistry.PerformButtonClick()
+        Return text
+    End Function
+
+    ''' <summary>Shows the history window over the calculator, holding the text as if typed in it.</summary>
+    Public Function OpenHistory(ByVal calc As frmCalc, ByVal text As String) As frmHistry
+        Dim histry As New frmHistry
+        owned.Add(histry)
+        histry.txbNumber.Text = "0"
+        histry.Show(calc)
+        Application.DoEvents()
+        histry.txbHistry.Text = text
+        Return histry
+    End Function
+
     Public Function TextOf(ByVal f As Form) As String
         Dim parts As New List(Of String)
         Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -85,11 +123,18 @@ Module Ui
         Return found
     End Function
 
+    Private Sub OnHidden(ByVal sender As Object, ByVal e As EventArgs)
+        If Not DirectCast(sender, Form).Visible Then handled.Remove(DirectCast(sender, Form))
+    End Sub
+
     Private Sub OnIdle(ByVal sender As Object, ByVal e As EventArgs)
         For i As Integer = Application.OpenForms.Count - 1 To 0 Step -1
             Dim f As Form = Application.OpenForms(i)
-            If handled.Contains(f) OrElse Not f.Visible Then Continue For
+            If owned.Contains(f) OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
             handled.Add(f)
+            ' A dialog is answered again each time it is shown again.
+            RemoveHandler f.VisibleChanged, AddressOf OnHidden
+            AddHandler f.VisibleChanged, AddressOf OnHidden
             Seen.Add(TextOf(f))
             If steps.Count = 0 Then
                 Seen(Seen.Count - 1) = "unexpected: " & Seen(Seen.Count - 1)
