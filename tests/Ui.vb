@@ -6,7 +6,8 @@ Imports System.Reflection
 ''' <summary>
 ''' Drives the program's windows as a user would. Each window the program opens (a message box, an
 ''' input box, frmMsgBox, the history window) takes the next planned step, and its text is kept in
-''' Seen. A window that no step was planned for is noted as unexpected and closed.
+''' Seen. A window that no step was planned for, or whose planned button it lacks, is noted as
+''' unexpected and closed.
 ''' </summary>
 Module Ui
     Private ReadOnly steps As New List(Of Func(Of Form, Boolean))
@@ -136,17 +137,11 @@ Module Ui
             RemoveHandler f.VisibleChanged, AddressOf OnHidden
             AddHandler f.VisibleChanged, AddressOf OnHidden
             Seen.Add(TextOf(f))
-            If steps.Count = 0 Then
+            Dim stp As Func(Of Form, Boolean) = If(steps.Count = 0, Nothing, steps(0))
+            If steps.Count > 0 Then steps.RemoveAt(0)
+            If stp Is Nothing OrElse Not stp(f) Then
                 Seen(Seen.Count - 1) = "unexpected: " & Seen(Seen.Count - 1)
                 f.Close()
-                Return
-            End If
-            Dim stp As Func(Of Form, Boolean) = steps(0)
-            steps.RemoveAt(0)
-            If Not stp(f) Then
-                steps.Insert(0, stp)
-                handled.Remove(f)
-                Seen.RemoveAt(Seen.Count - 1)
             End If
             Return
         Next
