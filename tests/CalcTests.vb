@@ -98,6 +98,8 @@ Public Class CalcTests
             Assert.Equal("1'234'567", calc.txbNumber.Text)
             calc.tsmEndNumber4.PerformClick()
             Assert.Equal("123'4567", calc.txbNumber.Text)
+            calc.tsmEndNumber3.PerformClick()
+            Assert.Equal("1'234'567", calc.txbNumber.Text)
             Press(calc, "A1:30")
             Plan(Answer("OK"))
             calc.tsmEndCharComma.PerformClick()
@@ -124,7 +126,7 @@ Public Class CalcTests
         Using calc As frmCalc = StartCalc()
             calc.tsmEndCharApos.PerformClick()
             calc.tsmEndNumber4.PerformClick()
-            calc.Close()
+            calc.tsbClose.PerformClick()
         End Using
         Dim lines() As String = IO.File.ReadAllLines(IniPath(), Text.Encoding.GetEncoding("Shift-JIS"))
         Assert.Equal({"RegistKey=", "EndChara='", "EndNum=4", "HistryFontName=ＭＳ ゴシック", "HistryFontSize=11", _

@@ -185,6 +185,7 @@ Public Class HistryTests
                           Dim histry As frmHistry = DirectCast(f, frmHistry)
                           Plan(Answer("OK", "Noto Mono"), Answer("OK", "abc"), Answer("OK", "0"), Answer("OK", "14"))
                           histry.tsmFontNameMspg.PerformClick()
+                          Assert.Equal("ＭＳ Ｐゴシック", histry.txbHistry.Font.OriginalFontName)
                           histry.tsmFontNameOther.PerformClick()
                           histry.tsmFontSize9.PerformClick()
                           histry.tsmFontSizeOther.PerformClick()
