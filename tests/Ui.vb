@@ -107,7 +107,7 @@ Module Ui
         Return histry
     End Function
 
-    Public Function TextOf(ByVal f As Form) As String
+    Private Function TextOf(ByVal f As Form) As String
         Dim parts As New List(Of String)
         Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If field IsNot Nothing Then parts.Add(CStr(field.GetValue(f)))
