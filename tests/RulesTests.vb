@@ -35,6 +35,7 @@ Public Class RulesTests
     Public Sub HoursToTimeTextRoundsToWholeSeconds()
         Grouping(",", 3)
         Assert.Equal("2:30:45", myDecToTime(2.5125D))
+        Assert.Equal("2:00:00", myDecToTime(1.99999D))
         Assert.Equal("1,000:30:00", myDecToTime(1000.5D))
         Assert.Equal("-1:30:00", myDecToTime(-1.5D))
         Assert.Equal("-0:00:00", myDecToTime(-0.0001D))
