@@ -787,8 +787,8 @@ Public Class frmCalc
                 strMsg = "履歴が変更されています。変更後の内容を保存しますか？"
             End If
             If MsgBox(strMsg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                strHistry = frmHis.txbHistry.Text
-                If Len(strHistry) <= 60000 Then
+                If Len(frmHis.txbHistry.Text) <= 60000 Then
+                    strHistry = frmHis.txbHistry.Text
                     If strHistry <> "" Then
                         ' Spaces are removed, leading and trailing blank lines are dropped, and
                         ' exactly one vbCrLf is left at the end. Example: vbCrLf & "1 + 2" &
@@ -994,7 +994,10 @@ Public Class frmCalc
 
     Private Sub tsmMemView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmMemView.Click
         Dim frmTmp1 As New frmMsgBox
+        Dim bolSaveMyErrCatch As Boolean
 
+        ' The formatting below can raise the flag; the calculator's own error state is restored.
+        bolSaveMyErrCatch = myErrCatch
         Select Case myHistryFontStyle
             Case "太字"
                 frmTmp1.txbMessage.Font = New Drawing.Font _
@@ -1009,7 +1012,7 @@ Public Class frmCalc
         frmTmp1.lblTitle.Text = "メモリー値"
         frmTmp1.txbMessage.Text = "=" & Replace(strZeroTrim(decMem), vbCrLf, "") & vbCrLf & _
                 "（" & myDecToTime(decMem) & "）"
-        myErrCatch = False
+        myErrCatch = bolSaveMyErrCatch
         frmTmp1.btnOK.Visible = False
         frmTmp1.btnCancel.Visible = False
         frmTmp1.btnAbort.Visible = False

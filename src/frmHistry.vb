@@ -590,6 +590,7 @@ Public Class frmHistry
             MessageBox.Show("メモリーが桁数オーバーです。" & intRowCount + 1 & "行目)")
             intErrCharaNum = myRowCharaNum(intRowCount + 1) 'エラー行の文字数を取得
             txbNumber.Text = "0"
+            decMyCalc = 0
 
         End Try
 

@@ -56,6 +56,11 @@ Public Class CalcTests
             Press(calc, "Z")
             Assert.False(calc.lblMem.Visible)
             Assert.Equal("12" & vbCrLf & "+3" & vbCrLf & "=M+" & vbCrLf & "2" & vbCrLf & "*5" & vbCrLf & "=M-MC" & vbCrLf, HistoryText(calc))
+            Press(calc, "8/0=")
+            Plan(Answer("OK"))
+            calc.tsmMemView.PerformClick()
+            Press(calc, "3")
+            Assert.Equal("E", calc.txbNumber.Text)
         End Using
     End Sub
 
