@@ -42,7 +42,7 @@ Public Class frmCalc
     End Function
 
     '###################################################################################################
-    '                            M-BOUNDARY-1-B: 最終行の先頭文字を取得
+    '                            最終行の先頭文字を取得
     '###################################################################################################
     Private Function strLastRowStartChara() As String
         ' Returns the first character of the last row of the history, or "" when the history is
@@ -74,7 +74,7 @@ Public Class frmCalc
     End Function
 
     '###################################################################################################
-    '                            M-DISPLAY-1-A: 数字入力キーの処理
+    '                            数字入力キーの処理
     '###################################################################################################
     Private Sub OnNumber(ByVal intKey As Integer)
         Dim decTmp1 As Decimal
@@ -189,7 +189,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    '                            M-OPERATION-1-A: 四則演算キーの処理
+    '                            四則演算キーの処理
     '###################################################################################################
     Private Sub OnOperation(ByVal intOp As Integer)
         Dim bolTmp As Boolean
@@ -568,7 +568,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    '                            M-UNDO-1-A:　後退キーイベント
+    '                            後退キーイベント
     '###################################################################################################
     Private Sub btnUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUndo.Click
         Dim strTmp1 As String
@@ -620,7 +620,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    '                            M-SIGN-1-A: ±符号入力ボタン押下イベント
+    '                            ±符号入力ボタン押下イベント
     '###################################################################################################
     Private Sub btnPlusMinus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlusMinus.Click
         Dim strTmp1 As String
@@ -660,7 +660,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    '                            M-PERCENT-1-A: %演算ボタン押下イベント
+    '                            %演算ボタン押下イベント
     '###################################################################################################
     Private Sub btnPercent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPercent.Click
         Dim strTmp1 As String
@@ -762,7 +762,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    '                            M-HISTRY-1-A: 履歴表示ボタン押下イベント
+    '                            履歴表示ボタン押下イベント
     '###################################################################################################
     Private Sub tsbHistry_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHistry.ButtonClick
         Dim frmHis As New frmHistry
@@ -1031,7 +1031,7 @@ Public Class frmCalc
         btn0.Focus()
     End Sub
     '###################################################################################################
-    '                            M-CALCLOAD-1-A: 電卓の起動時の動作
+    '                            電卓の起動時の動作
     '###################################################################################################
     Private Sub frmCalc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objIniFile As System.IO.StreamReader
@@ -1105,7 +1105,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    '                            M-CALCEND-1-A: 電卓の終了時の動作
+    '                            電卓の終了時の動作
     '###################################################################################################
     Private Sub frmCalc_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim objIniFile As System.IO.StreamWriter
@@ -1132,7 +1132,7 @@ Public Class frmCalc
     End Sub
 
     '###################################################################################################
-    'M-KEY-1-A: キーボードからの入力処理
+    'キーボードからの入力処理
     '###################################################################################################
     Private Sub frmCalc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 

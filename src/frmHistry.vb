@@ -856,11 +856,11 @@ Public Class frmHistry
 
                     If Microsoft.VisualBasic.Left(strText, 1) = "M" Then '先頭にMがある場合
 
-                        strText = Mid(strText, 3) '!!! 表示用処理：先頭にMがある場合、Mを削除
+                        strText = Mid(strText, 3) '表示用処理：先頭にMがある場合、Mを削除
                         If Microsoft.VisualBasic.Left(strText, 1) = "M" Then
-                            strText = Mid(strText, 3) '!!! 表示用処理：先先頭にMがある場合、Mを削除
+                            strText = Mid(strText, 3) '表示用処理：先先頭にMがある場合、Mを削除
                             If Microsoft.VisualBasic.Left(strText, 1) = "M" Then
-                                strText = Mid(strText, 3) '!!! 表示用処理：先先々頭にMがある場合、Mを削除
+                                strText = Mid(strText, 3) '表示用処理：先先々頭にMがある場合、Mを削除
 
                             End If
                         End If
