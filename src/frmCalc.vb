@@ -255,7 +255,7 @@ Public Class frmCalc
         ' The first operand of a calculation, which has no pending operation, is written to the
         ' history without a sign. After an operator key with nothing new typed, no row is written.
         If bolTmp = False Then
-            If intLastKey <> KEY_OTHER Or intPrevOperation = 0 Then
+            If intLastKey <> KEY_OTHER Or intPrevOperation = OP_NO Then
                 strHistry &= strLastHistry & vbCrLf
                 If intOp = OP_EQUAL Then
                     strHistry &= "=" & vbCrLf

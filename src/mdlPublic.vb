@@ -75,12 +75,12 @@ Module mdlPublic
                 vSS = 0
             End If
             '
-            Dim vDateTime As System.TimeSpan
+            Dim vTimeSpan As System.TimeSpan
             '
-            vDateTime = New System.TimeSpan(vHH, vMM, vSS)
+            vTimeSpan = New System.TimeSpan(vHH, vMM, vSS)
             ' TimeSpan normalizes overflow ("1:90:00" gives 2.5); TotalHours is a Double, so
             ' values like one second carry binary rounding.
-            vRet = CDec(vDateTime.TotalHours)
+            vRet = CDec(vTimeSpan.TotalHours)
         Catch ex As Exception
             If myNoMsg = False Then
                 MessageBox.Show("桁数オーバーか数字以外の文字が含まれています。(myTimeToDec関数)")
@@ -121,7 +121,7 @@ Module mdlPublic
             vHH = CLng(Int(vHHMMSS / 3600D))
             vMM = CLng(Int((vHHMMSS - (vHH * 3600D)) / 60D))
             vSS = CLng(Int((vHHMMSS - (vHH * 3600D)) - (vMM * 60D)))
-            vResult = CStr((strFormatComma(CStr(vHH)))) & ":" & Format(vMM, "00") & ":" & _
+            vResult = strFormatComma(CStr(vHH)) & ":" & Format(vMM, "00") & ":" & _
              Format(vSS, "00")
             If myDecNumber < 0 Then
                 vResult = "-" & vResult
@@ -261,13 +261,10 @@ Module mdlPublic
     Public Function strInsCrlf(ByVal mystrNumber As String) As String
         Dim vRet As String
         Dim vIndex As Integer
-        Dim vHENsu As String
         If Len(mystrNumber) > 17 Then
             vIndex = InStr(mystrNumber, ".")
             If vIndex <> 0 AndAlso Len(Left(mystrNumber, vIndex - 1)) <= 17 Then
-                vRet = Left(mystrNumber, 17)
-                vHENsu = vRet & vbCrLf
-                vRet = vHENsu & Mid(mystrNumber, 18)
+                vRet = Left(mystrNumber, 17) & vbCrLf & Mid(mystrNumber, 18)
             Else
                 ' Without a point, or with more than 17 characters before it, the number is cut to
                 ' 16 characters plus "E" and flagged.
