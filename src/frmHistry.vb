@@ -53,7 +53,6 @@ Public Class frmHistry
     '自動計算用関数(対象外)
     Public Function decAutoCalc() As Decimal
 
-        Dim decBindAns As Decimal   '計算結果
         Dim decMyCalc As Decimal    'myCalc戻り値用変数
         Dim i As Integer            '繰り返し制御用変数
         Dim UI As Integer           'UBound戻り値
@@ -87,7 +86,6 @@ Public Class frmHistry
             intCount = 0     '行数制御初期化
             bolNoexpression = False
 
-            decBindAns = 0 '合計初期化
             i = 0           '行数制御初期化
 
             ' A blank row (CRLF CRLF) ends an expression just like a row starting with "=". An "="
@@ -131,7 +129,6 @@ Public Class frmHistry
                             myHistryMem = 0
                         Else
                             memFlg = False
-                            myHistryMem = myHistryMem
                         End If
 
                         If memFlg = True Then
@@ -148,7 +145,6 @@ Public Class frmHistry
                                 myHistryMem = 0
                             Else
                                 memFlg = False
-                                myHistryMem = myHistryMem
                             End If
                         End If
 
@@ -161,14 +157,8 @@ Public Class frmHistry
                                 myHistryMem -= decMyCalc
                             ElseIf memChara3 = "MC" Then  'MC処理
                                 myHistryMem = 0
-                            Else
-                                myHistryMem = myHistryMem
                             End If
                         End If
-
-                    Else    'M処理不要
-
-                        myHistryMem = myHistryMem
 
                     End If
 
@@ -465,8 +455,6 @@ Public Class frmHistry
             ins = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
             If ins < 0 Then
                 ins = Len(txbHistry.Text)
-            Else
-                ins = ins
             End If
             ' Selects from the faulty row's start up to, but not including, its CRLF, or up to the
             ' end of the text.
@@ -527,17 +515,12 @@ Public Class frmHistry
                 outs = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
                 If outs < 0 Then
                     outs = Len(txbHistry.Text)
-                Else
-                    outs = outs
                 End If
                 txbHistry.SelectionLength = outs - intErrCharaNum '該当文字列を選択
                 txbHistry.Focus() '履歴にフォーカスを与える
                 txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
             End If
         End If
-
-        Exit Sub
-
 
     End Sub
 
@@ -606,15 +589,11 @@ Public Class frmHistry
             ins = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
             If ins < 0 Then
                 ins = Len(txbHistry.Text)
-            Else
-                ins = ins
             End If
             txbHistry.SelectionLength = ins - intErrCharaNum '該当文字列を選択
             txbHistry.Focus() '履歴にフォーカスを与える
             txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
         End If
-
-        Exit Sub
 
     End Sub
 
@@ -742,7 +721,6 @@ Public Class frmHistry
                             ' result, such as closing the window, ends the run.
                             Select Case frmInput.ShowDialog() 'ダイアログ起動
                                 Case DialogResult.Abort
-                                    myHistryMem = myHistryMem
                                 Case DialogResult.Cancel
                                     myHistryMem = 0
                                 Case Else '×で消した場合終了
@@ -778,7 +756,6 @@ Public Class frmHistry
                             frmInput.btnCancel.Text = "次へ" 'ボタンのテキスト修正
                             Select Case frmInput.ShowDialog() 'ダイアログ起動
                                 Case DialogResult.Abort
-                                    myHistryMem = myHistryMem
                                 Case DialogResult.Cancel
                                     myHistryMem = 0
                                 Case Else '×で消した場合終了
@@ -814,7 +791,6 @@ Public Class frmHistry
                             frmInput.btnCancel.Text = "次へ" 'ボタンのテキスト修正
                             Select Case frmInput.ShowDialog() 'ダイアログ起動
                                 Case DialogResult.Abort
-                                    myHistryMem = myHistryMem
                                 Case DialogResult.Cancel
                                     myHistryMem = 0
                                 Case Else '×で消した場合終了
@@ -885,7 +861,6 @@ Public Class frmHistry
                         Case DialogResult.Cancel
                             myHistryMem -= decMyCalc
                         Case DialogResult.Abort
-                            myHistryMem = myHistryMem
                         Case Else   '×で消した場合終了
                             Exit Do
                     End Select
@@ -924,15 +899,11 @@ Public Class frmHistry
             ins = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
             If ins < 0 Then
                 ins = Len(txbHistry.Text)
-            Else
-                ins = ins
             End If
             txbHistry.SelectionLength = ins - intErrCharaNum '該当文字列を選択
             txbHistry.Focus() '履歴にフォーカスを与える
             txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
         End If
-
-        Exit Sub
 
     End Sub
 
@@ -1076,7 +1047,6 @@ Public Class frmHistry
         selectNum = finalRow - startRow
         txbHistry.SelectionStart = startRow
         txbHistry.SelectionLength = selectNum
-        Exit Sub
 
     End Sub
 
@@ -1103,8 +1073,6 @@ Public Class frmHistry
         strTmp = Replace(strTmp, myStrEndChara, "") '連続計算終了フラグ削除
 
         Clipboard.SetDataObject(strTmp)
-
-        Exit Sub
 
     End Sub
 
