@@ -767,7 +767,7 @@ Public Class frmCalc
     Private Sub tsbHistry_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHistry.ButtonClick
         Dim frmHis As New frmHistry
         Dim bolSaveMyErrCatch As Boolean
-        Dim dec1 As Decimal
+        Dim decHistryMem As Decimal
         Dim frmTmp1 As frmMsgBox
 
         ' The flag is cleared because the formatting calls in this method can raise it. The saved
@@ -805,8 +805,8 @@ Public Class frmCalc
 
                     'メモリー値と履歴値が異なっていた場合、一致させるか問い合わせる
                     If lblMem.Visible Then
-                        dec1 = frmHis.decAutoCalc()
-                        If decMem <> dec1 Then
+                        decHistryMem = frmHis.decAutoCalc()
+                        If decMem <> decHistryMem Then
                             frmTmp1 = New frmMsgBox
                             Select Case myHistryFontStyle
                                 Case "太字"
@@ -824,8 +824,8 @@ Public Class frmCalc
                                 Replace(strZeroTrim(decMem), vbCrLf, "") & vbCrLf & _
                                 "（" & myDecToTime(decMem) & "）" & vbCrLf & vbCrLf & _
                                 "履歴" & vbCrLf & "=" & _
-                                Replace(strZeroTrim(dec1), vbCrLf, "") & vbCrLf & _
-                                "（" & myDecToTime(dec1) & "）"
+                                Replace(strZeroTrim(decHistryMem), vbCrLf, "") & vbCrLf & _
+                                "（" & myDecToTime(decHistryMem) & "）"
                             myErrCatch = False
                             frmTmp1.btnOK.Visible = False
                             frmTmp1.btnCancel.Visible = False
@@ -834,7 +834,7 @@ Public Class frmCalc
                             frmTmp1.btnAbort.Text = "Yes"
                             frmTmp1.btnRetry.Text = "No"
                             If frmTmp1.ShowDialog = Windows.Forms.DialogResult.Abort Then
-                                decMem = dec1
+                                decMem = decHistryMem
                             End If
                             frmTmp1.Dispose()
                         End If
@@ -909,17 +909,17 @@ Public Class frmCalc
     End Sub
 
     Private Sub tsbCopy_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCopy.ButtonClick
-        Dim strA As String
+        Dim strCopyText As String
         If myErrCatch Then
             Beep()
             Exit Sub
         End If
-        strA = txbNumber.Text
+        strCopyText = txbNumber.Text
         ' Line breaks and the grouping character are removed so that a plain number reaches the
         ' clipboard. Example: 1,234,567 is copied as 1234567.
-        strA = Replace(strA, vbCrLf, "")
-        strA = Replace(strA, myStrEndChara, "")
-        SetDataObject(strA)
+        strCopyText = Replace(strCopyText, vbCrLf, "")
+        strCopyText = Replace(strCopyText, myStrEndChara, "")
+        SetDataObject(strCopyText)
     End Sub
 
     Private Sub tsmEndCharComma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmEndCharComma.Click

@@ -55,7 +55,7 @@ Public Class frmHistry
 
         Dim decMyCalc As Decimal    'myCalc戻り値用変数
         Dim i As Integer            '繰り返し制御用変数
-        Dim UI As Integer           'UBound戻り値
+        Dim intUBound As Integer    'UBound戻り値
         Dim strTmp() As String      'Split戻り値
         Dim strCalc As String       '計算文字列
         Dim memFlg As Boolean       'なし
@@ -100,7 +100,7 @@ Public Class frmHistry
             End If
 
             strTmp = Split(strCalc, "=")   'StringをString配列へ
-            UI = UBound(strTmp) '行数上限取得
+            intUBound = UBound(strTmp) '行数上限取得
 
             Do
                 ' True suppresses every message box, so this silent total never interrupts the
@@ -112,7 +112,7 @@ Public Class frmHistry
                     ' strTmp(i + 1) starts with the text after this expression's "=". Up to three
                     ' two-character marks (M+, M-, MC) there are applied to memory in order. For
                     ' example, "MCM+" clears memory and then adds this result.
-                    If UI >= i + 1 Then
+                    If intUBound >= i + 1 Then
 
                         strCalc = strTmp(i + 1)
                         memFlg = False
@@ -187,9 +187,9 @@ Public Class frmHistry
     '計算処理関数(非対象外)
     Private Function myCalc(Optional ByVal myNoMsg As Boolean = False) As Decimal
 
-        Dim vntArr() As String      '履歴最下行配列
-        Dim vntSelectTest As String '履歴２分割用
-        Dim UI As Integer           'UBound戻り値
+        Dim strRows() As String     '履歴最下行配列
+        Dim strRowStartChara As String '履歴２分割用
+        Dim intUBound As Integer    'UBound戻り値
         Dim decDigit As Decimal     '桁数
         Dim decBindAns As Decimal   '一時的な計算結果
         Dim decMyCalc As Decimal    '計算結果
@@ -197,18 +197,18 @@ Public Class frmHistry
         Dim bolCalcErr As Boolean   '計算中エラー検知
 
         '選択範囲の最下行を配列に挿入
-        vntArr = Split(strSelectText, vbCrLf)
+        strRows = Split(strSelectText, vbCrLf)
         ' Rows are split on CRLF only, so the history must use CRLF line breaks for rows to line
         ' up with the offsets from myRowCharaNum.
-        UI = UBound(vntArr)         '行数上限取得
+        intUBound = UBound(strRows)         '行数上限取得
 
         decBindAns = 0
         decDigit = 0
-        vntSelectTest = ""
+        strRowStartChara = ""
         strTmp = ""
 
         '計算行数が行数を超えていたら計算終了
-        If intCount > UI Then
+        If intCount > intUBound Then
 
             ' No rows remain. Callers treat this flag as the end of their loop.
             decMyCalc = 0
@@ -216,12 +216,12 @@ Public Class frmHistry
 
         Else    '先頭行の計算
             '選択行数の数字をＴｅｘｔからデシマルタイプ
-            If vntArr(intCount) Like "*:*" Then
+            If strRows(intCount) Like "*:*" Then
                 ' myErrCatch is read right after each conversion and reset before the next one, so
                 ' one faulty row does not mark later rows.
-                decBindAns = myTimeToDec(vntArr(intCount), True) '時間表示の場合
+                decBindAns = myTimeToDec(strRows(intCount), True) '時間表示の場合
             Else
-                decBindAns = myTextToDec(vntArr(intCount), True) '通常表示の場合
+                decBindAns = myTextToDec(strRows(intCount), True) '通常表示の場合
             End If
 
             If myErrCatch = True Then 'エラー検知
@@ -238,13 +238,13 @@ Public Class frmHistry
                 ' Every row after the first must start with an operator. Rows are applied strictly
                 ' top to bottom with no precedence, so rows "2", "+3", "*4" give 20, not 14. A row
                 ' starting with "=", or an empty row, ends the expression.
-                Do While intCount <= UI
+                Do While intCount <= intUBound
 
-                    vntSelectTest = Microsoft.VisualBasic.Left(vntArr(intCount), 1) '先頭一文字を取得
-                    If vntSelectTest = "=" Or vntSelectTest = "" Then 'nullチェック
+                    strRowStartChara = Microsoft.VisualBasic.Left(strRows(intCount), 1) '先頭一文字を取得
+                    If strRowStartChara = "=" Or strRowStartChara = "" Then 'nullチェック
                         Exit Do
                     End If
-                    strTmp = Mid(vntArr(intCount), 2) '演算子と数字の分割
+                    strTmp = Mid(strRows(intCount), 2) '演算子と数字の分割
                     '分割字数の数字をＴｅｘｔからデシマルタイプ
                     If strTmp Like "*:*" Then
                         decMyCalc = myTimeToDec(strTmp, True) '時間表示の場合
@@ -264,7 +264,7 @@ Public Class frmHistry
                     End If
 
                     Try
-                        Select Case vntSelectTest
+                        Select Case strRowStartChara
 
                             Case "+"
 
@@ -334,10 +334,10 @@ Public Class frmHistry
             ' or is blank, so the next call begins past the faulty expression and this call
             ' returns 0. Like and = share precedence and run left to right, so the test reads as
             ' (row Like "=*") = False.
-            Do While vntArr(intCount) Like "=*" = False And vntArr(intCount) <> ""
+            Do While strRows(intCount) Like "=*" = False And strRows(intCount) <> ""
                 intCount += 1
                 intRowCount += 1
-                If intCount > UI Then Exit Do
+                If intCount > intUBound Then Exit Do
             Loop
 
         End If
@@ -350,27 +350,25 @@ Public Class frmHistry
     Private Function myRowCharaNum(ByVal myRowNum As Integer) As Integer
 
         Dim i As Integer
-        Dim iInt As Integer
-        Dim sInt As Integer
-        Dim eInt As Integer
+        Dim intFound As Integer
+        Dim intStart As Integer
 
-        eInt = myRowNum
-        sInt = 0
-        iInt = 0
+        intStart = 0
+        intFound = 0
 
         ' Returns the offset where 1-based row myRowNum starts. Example: text "12\r\n+3", row 2
         ' gives 4. Row 1 always gives 0, and a row past the end gives the text length.
-        For i = 1 To eInt - 1
-            iInt = txbHistry.Text.IndexOf(vbCrLf, sInt)
-            If iInt < 0 Then
-                sInt = txbHistry.Text.Length
+        For i = 1 To myRowNum - 1
+            intFound = txbHistry.Text.IndexOf(vbCrLf, intStart)
+            If intFound < 0 Then
+                intStart = txbHistry.Text.Length
                 Exit For
             Else
-                sInt = iInt + 2
+                intStart = intFound + 2
             End If
         Next
 
-        myRowCharaNum = sInt
+        myRowCharaNum = intStart
 
     End Function
 
@@ -379,21 +377,21 @@ Public Class frmHistry
 
         Dim i As Integer
         Dim strTmp As String
-        Dim iInt As Integer
-        Dim eInt As Integer
-        Dim sInt As Integer
+        Dim intFound As Integer
+        Dim intSelStart As Integer
+        Dim intStart As Integer
 
         strTmp = txbHistry.Text
-        eInt = txbHistry.SelectionStart
+        intSelStart = txbHistry.SelectionStart
         i = 1
-        sInt = 0
+        intStart = 0
 
         Do
             ' Counts LF characters before SelectionStart to give its zero-based row. Example: text
             ' "1\r\n+2", SelectionStart 3 gives 1.
-            iInt = strTmp.IndexOf(vbLf, sInt)
-            If iInt < 0 Or iInt >= eInt Then Exit Do
-            sInt = iInt + 1
+            intFound = strTmp.IndexOf(vbLf, intStart)
+            If intFound < 0 Or intFound >= intSelStart Then Exit Do
+            intStart = intFound + 1
             i += 1
         Loop
 
@@ -418,7 +416,7 @@ Public Class frmHistry
 
     Private Sub tsbRecalc_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRecalc.ButtonClick
 
-        Dim ins As Integer
+        Dim intRowEnd As Integer
 
         If txbHistry.Text = "" Then
             MessageBox.Show("履歴がありません。")
@@ -452,13 +450,13 @@ Public Class frmHistry
         If intErrCharaNum > 0 Then '桁数オーバー、数字以外の文字が含まれている場合
             '全角の場合用
             txbHistry.SelectionStart = intErrCharaNum
-            ins = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
-            If ins < 0 Then
-                ins = Len(txbHistry.Text)
+            intRowEnd = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
+            If intRowEnd < 0 Then
+                intRowEnd = Len(txbHistry.Text)
             End If
             ' Selects from the faulty row's start up to, but not including, its CRLF, or up to the
             ' end of the text.
-            txbHistry.SelectionLength = ins - intErrCharaNum '該当文字列を選択
+            txbHistry.SelectionLength = intRowEnd - intErrCharaNum '該当文字列を選択
             txbHistry.Focus() '履歴にフォーカスを与える
             txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
         End If
@@ -469,7 +467,7 @@ Public Class frmHistry
 
         Dim decMyCalc As Decimal     '計算結果デシマル用変数
         Dim strCandidate As String   '履歴文字列用変数
-        Dim outs As Integer          '履歴文字列検索用
+        Dim intRowEnd As Integer     '履歴文字列検索用
 
         If txbHistry.SelectedText = "" Then
             strCandidate = Replace(txbHistry.Text, " ", "")
@@ -512,11 +510,11 @@ Public Class frmHistry
             If intErrCharaNum > 0 Then  '桁数オーバー、数字以外の文字が含まれている場合
                 '全角の場合用
                 txbHistry.SelectionStart = intErrCharaNum
-                outs = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
-                If outs < 0 Then
-                    outs = Len(txbHistry.Text)
+                intRowEnd = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
+                If intRowEnd < 0 Then
+                    intRowEnd = Len(txbHistry.Text)
                 End If
-                txbHistry.SelectionLength = outs - intErrCharaNum '該当文字列を選択
+                txbHistry.SelectionLength = intRowEnd - intErrCharaNum '該当文字列を選択
                 txbHistry.Focus() '履歴にフォーカスを与える
                 txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
             End If
@@ -528,7 +526,7 @@ Public Class frmHistry
 
         Dim decMyCalc As Decimal    '計算結果デシマル用変数
         Dim decBindAns As Decimal   '小計計算結果デシマル用変数
-        Dim ins As Integer          '履歴文字列検索用
+        Dim intRowEnd As Integer    '履歴文字列検索用
 
         decMyCalc = 0 '初期化
 
@@ -586,11 +584,11 @@ Public Class frmHistry
         If intErrCharaNum > 0 Then '桁数オーバー、数字以外の文字が含まれている場合
             '全角の場合用
             txbHistry.SelectionStart = intErrCharaNum
-            ins = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
-            If ins < 0 Then
-                ins = Len(txbHistry.Text)
+            intRowEnd = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
+            If intRowEnd < 0 Then
+                intRowEnd = Len(txbHistry.Text)
             End If
-            txbHistry.SelectionLength = ins - intErrCharaNum '該当文字列を選択
+            txbHistry.SelectionLength = intRowEnd - intErrCharaNum '該当文字列を選択
             txbHistry.Focus() '履歴にフォーカスを与える
             txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
         End If
@@ -603,13 +601,13 @@ Public Class frmHistry
         Dim frmInput As frmMsgBox    '各計算用ボタン用メッセージボックスフォーム
         Dim strTmp() As String       'テキスト表示時換算用変数
         Dim strText As String        '実行スタックナンバー用
-        Dim strHistry As String      '検索実行スタック用
-        Dim M As Boolean             'MC表示用
+        Dim strCalc As String        '検索実行スタック用
+        Dim memFlg As Boolean        'MC表示用
         Dim Mp As Boolean            'M＋連続エラー処理用
         Dim memChara As String       'メモリー文字列
-        Dim ins As Integer           '見えるところまでスクロールＮｏ文字仮決定用
+        Dim intRowEnd As Integer     '見えるところまでスクロールＮｏ文字仮決定用
         Dim bolRet As Boolean
-        Dim UI As Integer
+        Dim intUBound As Integer
         Dim i As Integer
 
 
@@ -669,12 +667,12 @@ Public Class frmHistry
         i = 0          '行数制御
         ' Same split as in decAutoCalc. Each segment starts with the memory marks of the previous
         ' expression's "=" row.
-        strHistry = Replace(strSelectText, vbLf & vbCr, vbLf & "=" & vbCr)  '次行先頭文字チェック用
+        strCalc = Replace(strSelectText, vbLf & vbCr, vbLf & "=" & vbCr)  '次行先頭文字チェック用
         If strSelectText Like vbCrLf & "*" Then      '先頭行先頭が改行か
-            strHistry = "=" & strHistry               '先頭行先頭に"="を付加
+            strCalc = "=" & strCalc               '先頭行先頭に"="を付加
         End If
-        strTmp = Split(strHistry, "=")   'StringをString配列へ
-        UI = UBound(strTmp) '行数上限取得
+        strTmp = Split(strCalc, "=")   'StringをString配列へ
+        intUBound = UBound(strTmp) '行数上限取得
 
         Do '計算が終わるまでループ
 
@@ -687,22 +685,22 @@ Public Class frmHistry
             '計算制御、エラー処理
             Try
 
-                If UI >= i + 1 Then  'UIを超えないとき
+                If intUBound >= i + 1 Then  'intUBoundを超えないとき
 
-                    strHistry = strTmp(i + 1)
-                    M = False
-                    memChara = Microsoft.VisualBasic.Left(strHistry, 2)
+                    strCalc = strTmp(i + 1)
+                    memFlg = False
+                    memChara = Microsoft.VisualBasic.Left(strCalc, 2)
 
                     If memChara = "M+" Then  'M+処理
-                        M = True
+                        memFlg = True
                         Mp = False
                         myHistryMem += decMyCalc
                     ElseIf memChara = "M-" Then 'M-処理
-                        M = True
+                        memFlg = True
                         Mp = False
                         myHistryMem -= decMyCalc
                     ElseIf memChara = "MC" Then  'MC処理
-                        M = True
+                        memFlg = True
                         ' MC on the first expression clears memory without a dialog.
                         If i <= 0 Then 'MCだけの時は処理しない
                             myHistryMem = 0
@@ -728,22 +726,22 @@ Public Class frmHistry
                             End Select
                         End If
                     Else
-                        M = False
+                        memFlg = False
                     End If
 
-                    If M = True Then
-                        strHistry = Mid(strHistry, 3)
-                        memChara = Microsoft.VisualBasic.Left(strHistry, 2)
+                    If memFlg = True Then
+                        strCalc = Mid(strCalc, 3)
+                        memChara = Microsoft.VisualBasic.Left(strCalc, 2)
                         If memChara = "M+" Then  'M+処理
-                            M = True
+                            memFlg = True
                             Mp = False
                             myHistryMem += decMyCalc
                         ElseIf memChara = "M-" Then 'M-処理
-                            M = True
+                            memFlg = True
                             Mp = False
                             myHistryMem -= decMyCalc
                         ElseIf memChara = "MC" Then  'MC処理
-                            M = True
+                            memFlg = True
                             txbNumber.Text = strZeroTrim(myHistryMem) 'Ｍ値表示
                             myErrCatch = False 'エラー検知初期化
                             frmInput.lblTitle.Text = "MCが入力されています。" & vbCrLf _
@@ -762,23 +760,23 @@ Public Class frmHistry
                                     Exit Do
                             End Select
                         Else
-                            M = False
+                            memFlg = False
                         End If
                     End If
 
-                    If M = True Then
-                        strHistry = Mid(strHistry, 3)
-                        memChara = Microsoft.VisualBasic.Left(strHistry, 2)
+                    If memFlg = True Then
+                        strCalc = Mid(strCalc, 3)
+                        memChara = Microsoft.VisualBasic.Left(strCalc, 2)
                         If memChara = "M+" Then  'M+処理
-                            M = True
+                            memFlg = True
                             Mp = False
                             myHistryMem += decMyCalc
                         ElseIf memChara = "M-" Then 'M-処理
-                            M = True
+                            memFlg = True
                             Mp = False
                             myHistryMem -= decMyCalc
                         ElseIf memChara = "MC" Then  'MC処理
-                            M = True
+                            memFlg = True
                             txbNumber.Text = strZeroTrim(myHistryMem) 'Ｍ値表示
                             myErrCatch = False 'エラー検知初期化
                             frmInput.lblTitle.Text = "MCが入力されています。" & vbCrLf _
@@ -797,13 +795,13 @@ Public Class frmHistry
                                     Exit Do
                             End Select
                         Else
-                            M = False
+                            memFlg = False
                         End If
                     End If
 
-                    If M = True Then
-                        strHistry = Mid(strHistry, 3)
-                        memChara = Microsoft.VisualBasic.Left(strHistry, 2)
+                    If memFlg = True Then
+                        strCalc = Mid(strCalc, 3)
+                        memChara = Microsoft.VisualBasic.Left(strCalc, 2)
                         ' A fourth mark is only reported. The three already applied stay in
                         ' memory.
                         If memChara = "M+" Or memChara = "M-" Or memChara = "MC" Then  'M+処理
@@ -896,11 +894,11 @@ Public Class frmHistry
         If intErrCharaNum > 0 Then '桁数オーバー、数字以外の文字が含まれている場合
             '全角の場合用
             txbHistry.SelectionStart = intErrCharaNum
-            ins = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
-            If ins < 0 Then
-                ins = Len(txbHistry.Text)
+            intRowEnd = txbHistry.Text.IndexOf(vbCrLf, intErrCharaNum)
+            If intRowEnd < 0 Then
+                intRowEnd = Len(txbHistry.Text)
             End If
-            txbHistry.SelectionLength = ins - intErrCharaNum '該当文字列を選択
+            txbHistry.SelectionLength = intRowEnd - intErrCharaNum '該当文字列を選択
             txbHistry.Focus() '履歴にフォーカスを与える
             txbHistry.ScrollToCaret() '選択範囲が見えるところまでスクロール
         End If
@@ -1131,12 +1129,12 @@ Public Class frmHistry
 
     Private Sub tsmFontNameOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmFontNameOther.Click
 
-        Dim strCandidate As Object '文字列用変数
+        Dim strCandidate As String '文字列用変数
 
         strCandidate = InputBox("フォント名を入力し、[OK]をクリックしてください。", "フォント名設定", myHistryFontName)
         ' InputBox returns "" on Cancel, so Cancel keeps the current font.
         If strCandidate <> "" Then '文字列を入力した場合
-            myHistryFontName = CStr(strCandidate)
+            myHistryFontName = strCandidate
             Call OnFontChange()
         End If
 
@@ -1179,7 +1177,7 @@ Public Class frmHistry
 
     Private Sub tsmFontSizeOther_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmFontSizeOther.Click
 
-        Dim strCandidate As Object   '文字数用変数
+        Dim strCandidate As String   '文字数用変数
         Dim intFontSize As Integer
 
         strCandidate = InputBox("フォントサイズ(数字)を入力し、[OK]をクリックしてください。", "フォントサイズ設定", CStr(myHistryFontSize))
