@@ -1066,9 +1066,9 @@ Public Class frmHistry
 
         strTmp = txbNumber.Text
 
-        ' Only the bare number reaches the clipboard, without line breaks or the end marker.
+        ' Only the bare number reaches the clipboard, without line breaks or the grouping character.
         strTmp = Replace(strTmp, vbCrLf, "") '改行除去
-        strTmp = Replace(strTmp, myStrEndChara, "") '連続計算終了フラグ削除
+        strTmp = Replace(strTmp, myStrEndChara, "") '区切文字削除
 
         Clipboard.SetDataObject(strTmp)
 
